@@ -368,7 +368,7 @@ Public Class Form1
         ToolStripMenuItem_Mode.Visible = False
 
         ' Reg Check
-        sTmp = Replace(sAppExe, "RenreTix", "1", 1, -1, CompareMethod.Binary)
+        sTmp = Replace(sAppExe, "MelteTro", "1", 1, -1, CompareMethod.Binary)
         sTmp = sTmp & Microsoft.VisualBasic.Right(Replace(Replace(sAppVersion, "Ver ", "0", 1, -1, CompareMethod.Binary), ".", "", 1, -1, CompareMethod.Binary), 4)
         sTmp5 = Convert.ToString(Convert.ToInt64(sTmp, 10), 8)
         lTmp1 = sTmp5 * 1

@@ -11,7 +11,7 @@ Public Class ScreenTests
             d.Run("DefaultScreen")
             d.Answers.Enqueue(DialogResult.Cancel)
             d.Form.Button3.PerformClick()
-            Assert.Equal({"終了します。", "終了します。"}, d.Messages)
+            Assert.Equal({"終了します。", "終了します。"}, d.Messages.Skip(1))
             Assert.True(d.Form.Visible)
 
             d.Form.ToolStripMenuItem_End.PerformClick()

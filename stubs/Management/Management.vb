@@ -3,7 +3,6 @@
 ' Mac_Get が呼ぶ型とメンバーだけを持ち、Win32_NetworkAdapterConfiguration の MACAddress として
 ' このマシンのネットワークアダプタの実際の MAC アドレスを WMI の形式（AA:BB:CC:DD:EE:FF）で返す。
 ' MAC アドレスの無いアダプタ（ループバック）は含めない。
-Imports System.Net.NetworkInformation
 
 Namespace System.Management
 

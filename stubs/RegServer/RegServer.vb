@@ -2,9 +2,6 @@
 ' このマシンのループバックのポート 80 で待ち受け、リクエストを読み、_OK<hr> を含まない
 ' HTTP 応答を返して接続を閉じる。ライセンスサーバの代わりなので、登録は常に断る。
 ' apps.example は hosts の「127.0.0.1 apps.example」でこのマシンを指す。
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
 
 Module RegServer
 

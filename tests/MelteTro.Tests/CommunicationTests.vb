@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-
 Public Class CommunicationTests
 
     ' テストの相手: 1 回だけ受信して、その内容を返し、sReply を送り返す
@@ -81,7 +78,7 @@ Public Class CommunicationTests
         Using d As New FormDriver()
             d.Form.TextBox121.Text = "[4F][4B][0D]"
             d.Form.TextBox122.Text = "[4F][4B][0D]"
-            Dim onDoubleClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim onDoubleClick As MethodInfo = GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
             onDoubleClick.Invoke(d.Form.TextBox121, {EventArgs.Empty})
             Assert.Equal("OK■", d.Form.TextBox121.Text)
             onDoubleClick.Invoke(d.Form.TextBox121, {EventArgs.Empty})

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Text
-
 ' テスト用: MelteTro.ini を用意して Form1 を開き、表示される MsgBox に答える
 Public Class FormDriver
     Implements IDisposable
@@ -35,15 +32,15 @@ Public Class FormDriver
     End Function
 
     Public Shared Function FreePort() As Integer
-        Dim oListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Dim oListener As New TcpListener(IPAddress.Loopback, 0)
         oListener.Start()
-        FreePort = CType(oListener.LocalEndpoint, Net.IPEndPoint).Port
+        FreePort = CType(oListener.LocalEndpoint, IPEndPoint).Port
         oListener.Stop()
     End Function
 
-    ' Form1 の Private なメソッド（イベントハンドラ等）を呼ぶ
-    Public Sub Run(ByVal sName As String, ParamArray args() As Object)
-        Form.GetType().GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, args)
+    ' Form1 の Private なメソッドを呼ぶ
+    Public Sub Run(ByVal sName As String)
+        Form.GetType().GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, Nothing)
     End Sub
 
     ' 条件が満たされるまでメッセージを処理する

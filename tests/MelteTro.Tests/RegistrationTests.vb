@@ -1,6 +1,3 @@
-Imports System.Net.NetworkInformation
-Imports Microsoft.Win32
-
 Public Class RegistrationTests
 
     Private Const sKeyPath As String = "SoftWare\RenreTix\MelteTro"

@@ -25,13 +25,13 @@ Public Class SettingsTests
             Assert.Equal(CStr(iPort), aINI.IniFileRead("LAN", "Port", "", FormDriver.IniPath))
             Assert.True(d.Form.GroupBox12.Visible)
             Assert.False(d.Form.Button2.Visible)
-            Using oClient As New Net.Sockets.TcpClient
+            Using oClient As New TcpClient
                 oClient.Connect("127.0.0.1", iPort)
             End Using
-            d.Run("ToolStripMenuItem_Protocol_Click", d.Form, EventArgs.Empty)
+            d.Form.ToolStripMenuItem_Protocol.PerformClick()
         End Using
 
-        Using d As New FormDriver(IO.File.ReadAllText(FormDriver.IniPath, Text.Encoding.GetEncoding("shift_jis")), bBehind:=False)
+        Using d As New FormDriver(IO.File.ReadAllText(FormDriver.IniPath, Encoding.GetEncoding("shift_jis")), bBehind:=False)
             Assert.Equal("サーバ", d.Form.Label1.Text)
             Assert.False(d.Form.TextBox213.Enabled)
         End Using

@@ -1,6 +1,6 @@
 Public Class CommunicationTests
 
-    ' テストの相手: 1 回だけ受信して、その内容を返し、sReply を送り返す
+    ' テストの相手: 1 回だけ受信して、その内容を返し、bReply を送り返す
     Private Shared Function Peer(ByVal oListener As TcpListener, ByVal bReply() As Byte) As Task(Of Byte())
         Return Task.Run(Function()
                             Using oClient As TcpClient = oListener.AcceptTcpClient()

@@ -22,6 +22,7 @@ Public Class Form1
         Dim bytRecvBuffer(1072) As Byte
         Dim bytRecv() As Byte = bytRecvBuffer
         Dim bytSB As Integer
+        Dim iRecv As Integer = 0
         objTcpClient = New TcpClient
         Try
             With objTcpClient
@@ -33,13 +34,14 @@ Public Class Form1
                 With objNetStream
                     'データ送信
                     .Write(bytSendBuffer, 0, bytSendBuffer.Length)
-                    'データ受信
+                    'データ受信（切断されるか、1秒間続きが届かなくなるまで）
                     Do
-                        bytSB = .Read(bytRecvBuffer, 0, bytRecvBuffer.Length)
+                        bytSB = .Read(bytRecvBuffer, iRecv, bytRecvBuffer.Length - iRecv)
                         If bytSB = 0 Then
                             Exit Do
                         End If
-                    Loop While .DataAvailable = True
+                        iRecv = iRecv + bytSB
+                    Loop While .DataAvailable = True OrElse objTcpClient.Client.Poll(1000000, SelectMode.SelectRead)
 
                     bytRecv = bytRecvBuffer
                 End With
@@ -418,9 +420,9 @@ Public Class Form1
                 ' データを受信して、バイト型の配列に格納する
                 With objNetStream
                     Do
-                        If .DataAvailable Then
+                        If .DataAvailable And j < byt.Length Then
                             'ストリームが読み取り可能かを調べる
-                            j = .Read(byt, 0, byt.Length)
+                            j = j + .Read(byt, j, byt.Length - j)
                         Else
                             If j <> 0 Then
                                 Dim resByte(j - 1) As Byte
@@ -446,6 +448,9 @@ Public Class Form1
                                     sLog(0, iLog) = Format(Now, "yyyy/MM/dd HH:mm:ss.fff") : sLog(1, iLog) = "Send" : sLog(2, iLog) = ByteToHex(sndByte)
                                     Label4.Text = "データ件数" & vbCrLf & iLog & "件"
                                 End If
+                                Exit Do
+                            ElseIf Not tcp.Client.Poll(1000000, SelectMode.SelectRead) Or tcp.Available = 0 Then
+                                ' 1秒間受信が無いか、受信前に切断された
                                 Exit Do
                             End If
                         End If

@@ -1,12 +1,16 @@
 Public Class CommunicationTests
 
-    ' テストの相手: 1 回だけ受信して、その内容を返し、bReply を送り返す
-    Private Shared Function Peer(ByVal oListener As TcpListener, ByVal bReply() As Byte) As Task(Of Byte())
+    ' テストの相手: 1 回だけ受信して、その内容を返し、bReply を送り返す（bMore があれば少し後に続けて送る）
+    Private Shared Function Peer(ByVal oListener As TcpListener, ByVal bReply() As Byte, Optional ByVal bMore() As Byte = Nothing) As Task(Of Byte())
         Return Task.Run(Function()
                             Using oClient As TcpClient = oListener.AcceptTcpClient()
                                 Dim buf(99) As Byte
                                 Dim n As Integer = oClient.GetStream().Read(buf, 0, buf.Length)
                                 oClient.GetStream().Write(bReply, 0, bReply.Length)
+                                If bMore IsNot Nothing Then
+                                    Threading.Thread.Sleep(300)
+                                    oClient.GetStream().Write(bMore, 0, bMore.Length)
+                                End If
                                 oListener.Stop()
                                 Return buf.Take(n).ToArray()
                             End Using
@@ -23,7 +27,7 @@ Public Class CommunicationTests
     Public Sub ClientSend_SendsHexAndText_ShowsTheReplyAndCountsTheLog()
         Dim oListener As TcpListener = Nothing
         Using d As FormDriver = ClientAt(oListener)
-            Dim tPeer As Task(Of Byte()) = Peer(oListener, {&H4F, &H4B})
+            Dim tPeer As Task(Of Byte()) = Peer(oListener, {&H4F}, {&H4B})   ' 返事は 2 回に分かれて届く
             d.Form.TextBox111.Text = "[41][42]C"
             d.Form.Button2.PerformClick()
 
@@ -59,6 +63,10 @@ Public Class CommunicationTests
         Dim iPort As Integer = FormDriver.FreePort()
         Using d As New FormDriver(FormDriver.Lan("サーバ", iPort, ""))
             d.Form.TextBox111.Text = "[06]OK"
+            ' 先に接続して何も送らない相手は切られ、次の相手に答える（直っていなければ、6 秒後の 1 バイトまで待ち続ける）
+            Dim oSilent As New TcpClient
+            oSilent.Connect("127.0.0.1", iPort)
+            Task.Delay(6000).ContinueWith(Sub(t) oSilent.Client.Send({&H58}))
             Using oClient As New TcpClient
                 oClient.Connect("127.0.0.1", iPort)
                 oClient.GetStream().Write({1, 2, &H41}, 0, 3)

@@ -18,11 +18,11 @@ Public Class Form1
     Dim iAppLeft As Long
     Dim iAppTop As Long
 
-    Private Function SoketCom(ByVal sender As Object, ByVal e As EventArgs, ByVal bytSendBuffer As Byte()) As Byte()
+    Private Function SoketCom(ByVal sender As Object, ByVal e As EventArgs, ByVal bytSendBuffer As Byte(), Optional ByRef iRecv As Integer = 0) As Byte()
         Dim bytRecvBuffer(1072) As Byte
         Dim bytRecv() As Byte = bytRecvBuffer
         Dim bytSB As Integer
-        Dim iRecv As Integer = 0
+        iRecv = 0
         objTcpClient = New TcpClient
         Try
             With objTcpClient
@@ -76,7 +76,7 @@ Public Class Form1
         Dim i As Integer
         Dim c As String
 
-        ReDim buf(4096)
+        ReDim buf(Len(s))
 
         c = s
         Do While Len(c) <> 0
@@ -266,6 +266,7 @@ Public Class Form1
     Private Sub Reg_Del(ByVal sSubKeyName As String)
         ' レジストリの削除
         Dim rKey As RegistryKey = Registry.CurrentUser.CreateSubKey(sSubKeyName)
+        rKey.Close()
         Registry.CurrentUser.DeleteSubKeyTree(sSubKeyName)
     End Sub
 
@@ -273,6 +274,7 @@ Public Class Form1
         ' サブキー数の取得
         Dim rKey As RegistryKey = Registry.CurrentUser.OpenSubKey(sSubKeyName, False)
         Reg_SubCount = rKey.SubKeyCount
+        rKey.Close()
     End Function
 
     Private Function Http_Get(ByVal Server As String, ByVal Path As String, ByVal Request As String) As String
@@ -440,6 +442,7 @@ Public Class Form1
                                 Dim sndByte() As Byte = HexToByte(sTmp, k)
                                 If k < 1 Then
                                     MsgBox("送信データに不正な文字 [ " & sTmp & " ] があります。", MsgBoxStyle.Information, "メッセージ")
+                                    tcp.Close()
                                     Exit Sub
                                 End If
                                 .Write(sndByte, 0, sndByte.Length)
@@ -477,6 +480,7 @@ Public Class Form1
         Dim bytRecvTmp() As Byte
         Dim bytRecv(1) As Byte
         Dim iByte As Integer
+        Dim iRecv As Integer
         Dim i As Integer
         Dim j As Integer
 
@@ -501,9 +505,9 @@ Public Class Form1
 
         Try
             bytRecvBuffer = bytSendBuffer
-            bytRecvTmp = SoketCom(sender, e, bytRecvBuffer)
+            bytRecvTmp = SoketCom(sender, e, bytRecvBuffer, iRecv)
             For i = bytRecvTmp.Length - 1 To 0 Step -1
-                If bytRecvTmp(i) <> 0 Then
+                If i < iRecv Then
                     ReDim bytRecv(i)
                     For j = 0 To i
                         bytRecv(j) = bytRecvTmp(j)

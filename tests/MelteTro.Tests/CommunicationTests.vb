@@ -64,10 +64,9 @@ Public Class CommunicationTests
         Using d As New FormDriver(FormDriver.Lan("サーバ", iPort, ""))
             d.Form.TextBox111.Text = "[06]OK"
             ' 先に接続して何も送らない相手は切られ、次の相手に答える（直っていなければ、6 秒後の 1 バイトまで待ち続ける）
-            Dim oSilent As New TcpClient
-            oSilent.Connect("127.0.0.1", iPort)
-            Task.Delay(6000).ContinueWith(Sub(t) oSilent.Client.Send({&H58}))
-            Using oClient As New TcpClient
+            Using oSilent As New TcpClient, oClient As New TcpClient
+                oSilent.Connect("127.0.0.1", iPort)
+                Task.Delay(6000).ContinueWith(Sub(t) oSilent.Client.Send({&H58}))
                 oClient.Connect("127.0.0.1", iPort)
                 oClient.GetStream().Write({1, 2, &H41}, 0, 3)
                 Assert.True(d.WaitFor(Function() d.Form.TextBox121.Text = "[01][02][41]"))

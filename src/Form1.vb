@@ -20,7 +20,6 @@ Public Class Form1
 
     Private Function SoketCom(ByVal sender As Object, ByVal e As EventArgs, ByVal bytSendBuffer As Byte(), Optional ByRef iRecv As Integer = 0) As Byte()
         Dim bytRecvBuffer(1072) As Byte
-        Dim bytRecv() As Byte = bytRecvBuffer
         Dim bytSB As Integer
         iRecv = 0
         objTcpClient = New TcpClient
@@ -42,8 +41,6 @@ Public Class Form1
                         End If
                         iRecv = iRecv + bytSB
                     Loop While .DataAvailable = True OrElse objTcpClient.Client.Poll(1000000, SelectMode.SelectRead)
-
-                    bytRecv = bytRecvBuffer
                 End With
             End With
         Catch ex As Exception
@@ -55,7 +52,7 @@ Public Class Form1
             LabelErrorDisp2.Visible = True
         End Try
         objTcpClient.Close()
-        SoketCom = bytRecv
+        SoketCom = bytRecvBuffer
 
     End Function
 
@@ -109,7 +106,7 @@ Public Class Form1
 
         ReDim tmp(MaxIndex)
         For i = 0 To MaxIndex
-            tmp(i) = CType(buf(i), Byte)
+            tmp(i) = buf(i)
         Next
         HexToByte = tmp
         iMax = MaxIndex + 1
@@ -405,9 +402,6 @@ Public Class Form1
         ' 常時受信
         Dim byt(2048) As Byte
         Dim sTmp As String = ""
-        Dim sTmp2 As String = ""
-        Dim s(100) As String
-        Dim i As Integer = 0
         Dim j As Integer
         Dim k As Integer
         Dim objNetStream As System.Net.Sockets.NetworkStream

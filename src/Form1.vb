@@ -470,7 +470,6 @@ Public Class Form1
         ' 送信
         Dim sTmp As String
         Dim bytSendBuffer() As Byte
-        Dim bytRecvBuffer() As Byte
         Dim bytRecvTmp() As Byte
         Dim bytRecv(1) As Byte
         Dim iByte As Integer
@@ -498,8 +497,7 @@ Public Class Form1
         System.Windows.Forms.Application.DoEvents()       '再描画
 
         Try
-            bytRecvBuffer = bytSendBuffer
-            bytRecvTmp = SoketCom(sender, e, bytRecvBuffer, iRecv)
+            bytRecvTmp = SoketCom(sender, e, bytSendBuffer, iRecv)
             For i = bytRecvTmp.Length - 1 To 0 Step -1
                 If i < iRecv Then
                     ReDim bytRecv(i)
@@ -513,7 +511,7 @@ Public Class Form1
             TextBox122.Text = ByteToHex(bytRecv)
             If iLog < iLogMax Then
                 iLog = iLog + 1
-                sLog(0, iLog) = Format(Now, "yyyy/MM/dd HH:mm:ss.fff") : sLog(1, iLog) = "Send" : sLog(2, iLog) = ByteToHex(bytRecvBuffer)
+                sLog(0, iLog) = Format(Now, "yyyy/MM/dd HH:mm:ss.fff") : sLog(1, iLog) = "Send" : sLog(2, iLog) = ByteToHex(bytSendBuffer)
                 Label4.Text = "データ件数" & vbCrLf & iLog & "件"
             End If
             If iLog < iLogMax Then

@@ -21,7 +21,6 @@ Public Class Form1
     Private Function SoketCom(ByVal sender As Object, ByVal e As EventArgs, ByVal bytSendBuffer As Byte(), Optional ByRef iRecv As Integer = 0) As Byte()
         Dim bytRecvBuffer(1072) As Byte
         Dim bytSB As Integer
-        iRecv = 0
         objTcpClient = New TcpClient
         Try
             With objTcpClient
